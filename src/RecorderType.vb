@@ -1,0 +1,7 @@
+''' <summary>
+''' The kind of recorder a camera channel is planned for.
+''' </summary>
+Public Enum RecorderType
+    DVR
+    NVR
+End Enum
