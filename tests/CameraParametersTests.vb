@@ -143,7 +143,6 @@ Public Class CameraParametersTests
         SelectSubStream(1, "6")
         Using copy As New CameraParameters
             _form.Controls.Add(copy)
-            copy.BitRateMbpsMainMax = 20
             copy.CopyValuesFrom(_strip)
             Assert.Equal("15", copy.FrameRateMainText)
             Assert.Equal(7168, copy.BitRateKbpsMain)
