@@ -250,6 +250,8 @@ Public Class CameraParameters
     Public Sub NumericUpDownBitRateMain_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDownBitRateMain.ValueChanged
         If Me.BitRateKbpsMain > BitRateMbpsMainMax * 1000 Then
             ErrorProvider.SetError(NumericUpDownBitRateMain, "Exceeds recorder's limits")
+        Else
+            ErrorProvider.SetError(NumericUpDownBitRateMain, "")
         End If
         Dim mainStream As Integer = Me.BitRateKbpsMain
         Dim subStream As Integer = IIf(Me.IncludeSubStream, Me.BitRateKbpsSubStream, 0)

@@ -99,10 +99,14 @@ Public Class CameraParametersTests
     End Sub
 
     <Fact>
-    Public Sub TypedMainBitRateRecomputesStorage()
+    Public Sub TypedMainBitRateRecomputesStorageAndLimitFlag()
         SelectMain(1, "15")
         _strip.NumericUpDownBitRateMain.Value = 1000
         Assert.Equal(Gb(1000), _strip.StoragePerDayGb)
+        _strip.NumericUpDownBitRateMain.Value = 21000
+        Assert.Equal("Exceeds recorder's limits", _strip.ErrorProvider.GetError(_strip.NumericUpDownBitRateMain))
+        _strip.NumericUpDownBitRateMain.Value = 5000
+        Assert.Equal("", _strip.ErrorProvider.GetError(_strip.NumericUpDownBitRateMain))
     End Sub
 
     <Fact>
