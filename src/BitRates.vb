@@ -27,12 +27,10 @@ Public Class BitRates
                 ' fall through to 0; only the listed strings such as "3.5" and "25/30" match.
                 If BitRatesByFrameRateMain.ContainsKey(FrameRate) Then
                     Dim ResList As List(Of Integer) = BitRatesByFrameRateMain(FrameRate)
-                    If Resolution >= 0 Then
-                        ' A negative or too-large index returns 0 instead of raising
-                        ' ArgumentOutOfRangeException from the list indexer.
-                        If Resolution < ResList.Count Then
-                            Return ResList(Resolution)
-                        End If
+                    ' A too-large index returns 0 instead of raising ArgumentOutOfRangeException
+                    ' from the list indexer.
+                    If Resolution < ResList.Count Then
+                        Return ResList(Resolution)
                     End If
                 End If
             End If
@@ -52,10 +50,8 @@ Public Class BitRates
             If Resolution >= 0 Then
                 If BitRatesByFrameRateSubStream.ContainsKey(FrameRate) Then
                     Dim ResList As List(Of Integer) = BitRatesByFrameRateSubStream(FrameRate)
-                    If Resolution >= 0 Then
-                        If Resolution < ResList.Count Then
-                            Return ResList(Resolution)
-                        End If
+                    If Resolution < ResList.Count Then
+                        Return ResList(Resolution)
                     End If
                 End If
             End If
